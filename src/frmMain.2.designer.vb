@@ -1,0 +1,53 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnKeyboardEntireScreen As System.Windows.Forms.Button
+    Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents btnKeyboardActiveWindowOnly As System.Windows.Forms.Button
+    Friend WithEvents gbWindowsAPIFunctions As System.Windows.Forms.GroupBox
+    Friend WithEvents pnlWindow As System.Windows.Forms.Panel
+    Friend WithEvents lblDragIcon As System.Windows.Forms.Label
+    Friend WithEvents pnlIcon As System.Windows.Forms.Panel
+    Friend WithEvents chkClientAreaOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents tmr As System.Windows.Forms.Timer
+    Friend WithEvents tsTop As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsBtnStart As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsBtnPause As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsDdBtnOptions As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsMnuTopMostWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsMnuOpenImageAfterSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuKeepAspectRatio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsLblInformation As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents gbKeyboardFunctions As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsBtnClearCapture As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cMnuImageOptions As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cMnuViewImageActualSize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pnlImageView As System.Windows.Forms.Panel
+    Friend WithEvents tTip As System.Windows.Forms.ToolTip
+    Friend WithEvents tsMnuHideProgramOnFullCapture As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullScreenCaptureDelay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsCmbCaptureDelay As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents FitCapturedInDisplayBoxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsMnuFullScreenColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullScreenDrawMode As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullscreenModeDefault As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullscreenModeQuality As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullScreenDrawStyle As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullscreenDrawStyleBoxOutline As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullscreenDrawStyleBoxFill As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkCaptureReSizeStretchToViewScreen As System.Windows.Forms.CheckBox
+    Friend WithEvents tsMnuFullscreenDrawColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMnuFullscreenFillColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cMnuViewImageFitSize As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkFullscreenWithoutProgram As System.Windows.Forms.CheckBox
+    Friend WithEvents tsSBtnSaveImage As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cMnuTargetScreenshot As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cMnuCaptureObjectWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cMnuCaptureParentWindow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+End Class
