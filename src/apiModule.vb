@@ -182,7 +182,7 @@ Module apiModule
     ''' DCs are a limited shared resource.
     ''' </summary>
     Public Declare Auto Function GetDC Lib "user32" Alias "GetDC" _
-    (ByVal hWnd As IntPtr) As Integer
+    (ByVal hWnd As IntPtr) As IntPtr
 
     Public Declare Auto Function ReleaseDC Lib "user32" Alias "ReleaseDC" _
     (ByVal hwnd As IntPtr,
@@ -213,6 +213,13 @@ Module apiModule
     Public Function GetIconInfo(ByVal hIcon As IntPtr,
     ByRef piconinfo As ICONINFO) As Boolean
     End Function
+
+    <DllImport("user32.dll", EntryPoint:="DestroyIcon")>
+    Public Function DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+    End Function
+
+    Public Declare Function DeleteObject Lib "gdi32" Alias "DeleteObject" _
+    (ByVal hObject As IntPtr) As Boolean
 
     <DllImport("user32.dll", EntryPoint:="GetCursorInfo")>
     Public Function GetCursorInfo(ByRef pci As CURSORINFO) As Boolean
@@ -303,11 +310,11 @@ Module apiModule
     Public pauseTimer As Boolean = False
 
     Public Declare Auto Function GetWindowDC Lib "user32" Alias "GetWindowDC" _
-    (ByVal hwnd As IntPtr) As Integer
+    (ByVal hwnd As IntPtr) As IntPtr
 
     ''' <summary>
-    ''' This overload takes the Integer DC that GetDC and GetWindowDC return in this module, so no
-    ''' conversion is needed before releasing.
+    ''' This overload takes a DC held in an Integer. GetDC and GetWindowDC return pointer-sized
+    ''' DCs, which go to the IntPtr overload above.
     ''' </summary>
     Public Declare Auto Function ReleaseDC Lib "user32" Alias "ReleaseDC" _
     (ByVal hWnd As IntPtr,
@@ -443,16 +450,16 @@ Module apiModule
     Public cursorX, cursorY As Integer
 
     ''' <summary>
-    ''' Takes Integer DCs to match the Integer GetDC and GetWindowDC declarations above. SRCCOPY
-    ''' copies source pixels unchanged.
+    ''' Takes pointer-sized DCs, like those GetDC and GetWindowDC return above. SRCCOPY copies
+    ''' source pixels unchanged.
     ''' </summary>
     Public Declare Auto Function BitBlt Lib "gdi32" Alias "BitBlt" _
-    (ByVal hDestDC As Integer,
+    (ByVal hDestDC As IntPtr,
     ByVal x As Integer,
     ByVal y As Integer,
     ByVal nWidth As Integer,
     ByVal nHeight As Integer,
-    ByVal hSrcDC As Integer,
+    ByVal hSrcDC As IntPtr,
     ByVal xSrc As Integer,
     ByVal ySrc As Integer,
     ByVal dwRop As Integer) As Integer

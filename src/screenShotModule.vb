@@ -44,6 +44,34 @@ Module screenShotModule
     ' Picturebox mouse hotspot
     Public mouseHotspot As Point
 
+    ''' <summary>
+    ''' Returns the current mouse cursor as a bitmap, or Nothing while no cursor is showing, and
+    ''' sets mouseHotspot to its hotspot, so Cursor.Position - mouseHotspot is where it is drawn.
+    ''' </summary>
+    Public Function getCursorIconImage() As Bitmap
+        Dim cursorInformation As New CURSORINFO
+        cursorInformation.cbSize = System.Runtime.InteropServices.Marshal.SizeOf(GetType(CURSORINFO))
+
+        If GetCursorInfo(cursorInformation) AndAlso cursorInformation.flags = CURSOR_SHOWING Then
+            ' The cursor handle stays the system's; the copy and the two bitmaps of its icon info
+            ' are freed here.
+            Dim cursorIcon As IntPtr = CopyIcon(cursorInformation.hCursor)
+            Dim cursorIconInfo As New ICONINFO
+
+            If GetIconInfo(cursorIcon, cursorIconInfo) Then
+                mouseHotspot = New Point(cursorIconInfo.xHotspot, cursorIconInfo.yHotspot)
+                DeleteObject(cursorIconInfo.hbmMask)
+                DeleteObject(cursorIconInfo.hbmColor)
+            End If
+
+            Dim cursorImage As Bitmap = Icon.FromHandle(cursorIcon).ToBitmap()
+            DestroyIcon(cursorIcon)
+            Return cursorImage
+        End If
+
+        Return Nothing
+    End Function
+
     ' Set tiff compression parameter
     Public Sub setTiffCompressionQuality(ByVal quality As Integer)
         ' Replaces the shared encoderParameters, so only the most recent tiff or jpeg setter call
