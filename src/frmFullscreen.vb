@@ -111,7 +111,7 @@ Public Class frmFullscreen
         End If
     End Sub
 
-    Private Sub frmFullscreen_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDoubleClick
+    Private Sub frmFullscreen_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDoubleClick, pic.MouseDoubleClick
         Me.Close()
         frmMain.Show()
     End Sub

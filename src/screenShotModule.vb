@@ -327,8 +327,8 @@ Module screenShotModule
 
     ' Save tiff images with compression
     Public Sub SaveTiffWithCompressionSetting(ByVal image As System.Drawing.Image, ByVal szFileName As String, ByVal lCompression As Long)
-        ' The extension check is case-sensitive; other names are silently not saved.
-        If szFileName.EndsWith(".tif") = True Or szFileName.EndsWith(".tiff") = True Then
+        ' The extension check ignores case, like the caller's; other names are silently not saved.
+        If LCase(szFileName).EndsWith(".tif") = True Or LCase(szFileName).EndsWith(".tiff") = True Then
 
             Dim eps As New System.Drawing.Imaging.EncoderParameters(1)
             Dim ep As New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, _

@@ -116,18 +116,27 @@ int GetWindowRect(Window window, RECT *rect)
     return 1;
 }
 
-/* The parent window, or 0 for the desktop and for a top-level window (a child of the root). */
+/* The parent window, or 0 for the desktop and for a top-level window: a child of the root, or a
+ * window that a window manager has framed (it carries WM_STATE). */
 Window GetParent(Window window)
 {
     Window root = 0, parent = 0, *children = NULL;
-    unsigned int count;
+    Atom type = None;
+    int format;
+    unsigned long count, left;
+    unsigned char *state = NULL;
+    unsigned int child_count;
     if (!open_display())
         return 0;
     XErrorHandler previous = trap_x_errors();
-    XQueryTree(display, window, &root, &parent, &children, &count);
+    XQueryTree(display, window, &root, &parent, &children, &child_count);
     if (children)
         XFree(children);
-    if (!untrap_x_errors(previous) || parent == root)
+    XGetWindowProperty(display, window, XInternAtom(display, "WM_STATE", False), 0, 0, False,
+                       AnyPropertyType, &type, &format, &count, &left, &state);
+    if (state)
+        XFree(state);
+    if (!untrap_x_errors(previous) || parent == root || type != None)
         return 0;
     return parent;
 }

@@ -1,0 +1,46 @@
+''' <summary>
+''' While it is open, each modal dialog that shows up (message box, file or colour dialog) is
+''' handed to Answer, or closed, and its caption is kept, so a test never waits on one.
+''' </summary>
+Public Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Captions As New List(Of String)
+    Public Answer As Action(Of Form) = Sub(dialog) dialog.Close()
+    Private WithEvents watch As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        watch.Start()
+    End Sub
+
+    Private Sub watch_Tick(sender As Object, e As EventArgs) Handles watch.Tick
+        For Each dialog In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso Not ReferenceEquals(f.Tag, Me)).ToList()
+            dialog.Tag = Me
+            Captions.Add(dialog.Text)
+            Answer(dialog)
+        Next
+    End Sub
+
+    ''' <summary>Answers a save dialog as a user does: types the file name and presses Save.</summary>
+    Public Shared Function SaveAs(fileName As String) As Action(Of Form)
+        Return Sub(dialog)
+                   dialog.Controls.OfType(Of ComboBox).Single(Function(box) box.TabIndex = 1).Text = fileName
+                   dialog.Controls.OfType(Of Button).Single(Function(button) button.Text = "Save").PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Answers a colour dialog as a user does: types red, green and blue and presses OK.</summary>
+    Public Shared Function PickColor(color As Color) As Action(Of Form)
+        Return Sub(dialog)
+                   Dim boxes = dialog.Controls.OfType(Of TextBox).ToDictionary(Function(box) box.TabIndex)
+                   boxes(17).Text = color.R.ToString
+                   boxes(18).Text = color.G.ToString
+                   boxes(19).Text = color.B.ToString
+                   dialog.Controls.OfType(Of Button).Single(Function(button) button.Text = "OK").PerformClick()
+               End Sub
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        watch.Dispose()
+    End Sub
+End Class
