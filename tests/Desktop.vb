@@ -76,8 +76,18 @@ Public Module Desktop
     ''' that one hands keys such as Escape to a form's CancelButton (DoEvents does not).
     ''' </summary>
     Public Sub Pump(milliseconds As Integer)
-        Using loopContext As New ApplicationContext, stopper As New Timer With {.Interval = milliseconds}
-            AddHandler stopper.Tick, Sub() loopContext.ExitThread()
+        Dim deadline = Now.AddMilliseconds(milliseconds)
+        Using loopContext As New ApplicationContext, stopper As New Timer With {.Interval = 20}
+            AddHandler stopper.Tick,
+                Sub()
+                    ' A modal dialog's own loop runs inside this one; the loop ends after it. One that
+                    ' nothing answers is closed 10 s on, so that no test waits on it.
+                    Dim modal = Application.OpenForms.Cast(Of Form).Where(Function(form) form.Modal).ToList()
+                    If Now > deadline.AddSeconds(10) Then modal.ForEach(Sub(form) form.Close())
+                    If Now < deadline OrElse modal.Count > 0 Then Return
+                    stopper.Stop()
+                    loopContext.ExitThread()
+                End Sub
             stopper.Start()
             Application.Run(loopContext)
         End Using
@@ -92,7 +102,7 @@ Public Module Desktop
 
     Public Sub Click(control As Control)
         Dim place = OnScreen(control)
-        Xdotool($"mousemove {place.X + place.Width \ 2} {place.Y + place.Height \ 2} click 1")
+        Xdotool($"mousemove {place.X + 10} {place.Y + 10} click 1")
     End Sub
 
     ''' <summary>The main window, shown, as a start leaves it once the greeting is closed.</summary>

@@ -24,19 +24,24 @@ Public Class Dialogs
     ''' <summary>Answers a save dialog as a user does: types the file name and presses Save.</summary>
     Public Shared Function SaveAs(fileName As String) As Action(Of Form)
         Return Sub(dialog)
-                   dialog.Controls.OfType(Of ComboBox).Single(Function(box) box.TabIndex = 1).Text = fileName
+                   Dim nameBox = dialog.Controls.OfType(Of ComboBox).SingleOrDefault(Function(box) box.TabIndex = 1)
+                   If nameBox Is Nothing Then
+                       dialog.Close()
+                       Return
+                   End If
+                   nameBox.Text = fileName
                    dialog.Controls.OfType(Of Button).Single(Function(button) button.Text = "Save").PerformClick()
                End Sub
     End Function
 
-    ''' <summary>Answers a colour dialog as a user does: types red, green and blue and presses OK.</summary>
+    ''' <summary>Answers a colour dialog as a user does: types red, green and blue and presses Enter.</summary>
     Public Shared Function PickColor(color As Color) As Action(Of Form)
         Return Sub(dialog)
-                   Dim boxes = dialog.Controls.OfType(Of TextBox).ToDictionary(Function(box) box.TabIndex)
-                   boxes(17).Text = color.R.ToString
-                   boxes(18).Text = color.G.ToString
-                   boxes(19).Text = color.B.ToString
-                   dialog.Controls.OfType(Of Button).Single(Function(button) button.Text = "OK").PerformClick()
+                   dialog.Controls.OfType(Of TextBox).Single(Function(box) box.TabIndex = 17).Focus()
+                   SendInput($"key ctrl+a type {color.R}")
+                   SendInput($"key Tab ctrl+a type {color.G}")
+                   SendInput($"key Tab ctrl+a type {color.B}")
+                   SendInput("key Tab Return")
                End Sub
     End Function
 
