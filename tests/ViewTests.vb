@@ -20,6 +20,7 @@ Public Class ViewTests
     Public Sub ClickAndEnterToggleActualSizeAndFitWhichResizingRedoes()
         Dim main = ShowMain()
         main.btnCaptureEntireScreen.PerformClick()
+        Pump(500)
         Dim capture = screenShotModule.drawBitmapBuffer.Size
         Dim fitted = main.pnlImageView.Size
         Assert.AreEqual(fitted, main.picImage.Size)
