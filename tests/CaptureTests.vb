@@ -6,6 +6,13 @@ Public Class CaptureTests
     Private ReadOnly red As Color = Color.FromArgb(200, 30, 40)
     Private ReadOnly blue As Color = Color.FromArgb(20, 60, 210)
 
+    ''' <summary>A red window at (40, 40), 300 x 200, with a blue one inside at (90, 80), 120 x 80.</summary>
+    Private Function ShowBlueInRedAndMain() As frmMain
+        Dim outer = ShowWindow(New Rectangle(40, 40, 300, 200), red)
+        ShowWindow(New Rectangle(50, 40, 120, 80), blue, outer)
+        Return ShowMain()
+    End Function
+
     Private Shared Function Captured() As Bitmap
         Return screenShotModule.drawBitmapBuffer
     End Function
@@ -31,9 +38,7 @@ Public Class CaptureTests
 
     <Test>
     Public Sub DraggedTargetAndItsParentAreCaptured()
-        Dim outer = ShowWindow(New Rectangle(40, 40, 300, 200), red)
-        ShowWindow(New Rectangle(50, 40, 120, 80), blue, outer)
-        Dim main = ShowMain()
+        Dim main = ShowBlueInRedAndMain()
         Dim icon = OnScreen(main.pnlIcon).Location + New Size(10, 10)
 
         Xdotool($"mousemove {icon.X} {icon.Y}")
@@ -71,9 +76,7 @@ Public Class CaptureTests
 
     <Test>
     Public Sub SelectedAreaIsDrawnAndTakenWithEnter()
-        Dim outer = ShowWindow(New Rectangle(40, 40, 300, 200), red)
-        ShowWindow(New Rectangle(50, 40, 120, 80), blue, outer)
-        Dim main = ShowMain()
+        Dim main = ShowBlueInRedAndMain()
 
         Using dialogs As New Dialogs
             Dim overlay = OpenSelection(main, dialogs)

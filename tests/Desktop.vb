@@ -39,14 +39,16 @@ Public Module Desktop
     ''' </summary>
     Public Function ShowWindow(bounds As Rectangle, color As Color, Optional parent As IntPtr = Nothing) As IntPtr
         If xDisplay = IntPtr.Zero Then xDisplay = XOpenDisplay(IntPtr.Zero)
-        If parent = IntPtr.Zero Then parent = XDefaultRootWindow(xDisplay)
+        Dim topLevel = parent = IntPtr.Zero
+        If topLevel Then parent = XDefaultRootWindow(xDisplay)
         Dim attributes As New XSetWindowAttributes With {.backgroundPixel = New IntPtr(color.ToArgb And &HFFFFFF), .overrideRedirect = 1}
         Dim window = XCreateWindow(xDisplay, parent, bounds.X, bounds.Y, bounds.Width, bounds.Height, 0, 0, 1, IntPtr.Zero,
                                    New IntPtr(2 Or 512), attributes)
         XMapWindow(xDisplay, window)
         XLowerWindow(xDisplay, window)
         XSync(xDisplay, False)
-        xWindows.Add(window)
+        ' A window inside another goes when that one does.
+        If topLevel Then xWindows.Add(window)
         Pump(100)
         Return window
     End Function
