@@ -225,16 +225,17 @@ void *CopyIcon(void *icon)
     return copy;
 }
 
-/* Makes a colour bitmap and a mask bitmap (white where the icon is transparent) for the caller. */
+/* For a cursor from GetCursorInfo or CopyIcon: its hotspot, and a colour bitmap and a mask bitmap
+ * (white where the cursor is transparent) for the caller. */
 int GetIconInfo(void *icon, ICONINFO *info)
 {
     unsigned int width, height, pixel;
     int i = find_hotspot(icon);
-    if (GdipGetImageWidth(icon, &width) != 0 || GdipGetImageHeight(icon, &height) != 0)
+    if (i < 0 || GdipGetImageWidth(icon, &width) != 0 || GdipGetImageHeight(icon, &height) != 0)
         return 0;
-    info->fIcon = i < 0;
-    info->xHotspot = i < 0 ? width / 2 : hotspots[i].x;
-    info->yHotspot = i < 0 ? height / 2 : hotspots[i].y;
+    info->fIcon = 0;
+    info->xHotspot = hotspots[i].x;
+    info->yHotspot = hotspots[i].y;
     info->hbmColor = info->hbmMask = NULL;
     GdipCloneImage(icon, &info->hbmColor);
     GdipCreateBitmapFromScan0(width, height, 0, PIXEL_FORMAT_32BPP_ARGB, NULL, &info->hbmMask);
