@@ -108,11 +108,7 @@ Public Class CaptureTests
             Dim overlay = OpenSelection(main, dialogs)
             Xdotool("key Return")
             Assert.IsTrue(overlay.Visible, "Enter with no selection does nothing")
-            Console.WriteLine("FOCUS active=" & If(Form.ActiveForm Is Nothing, "none", Form.ActiveForm.Name) & " contains=" & overlay.ContainsFocus & " open=" & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Name & ":" & f.Visible)))
-            Process.Start("import", "-window root /tmp/t1.png").WaitForExit()
             Xdotool("key Escape")
-            Process.Start("import", "-window root /tmp/t2.png").WaitForExit()
-            Console.WriteLine("AFTER " & overlay.IsDisposed & " " & overlay.Visible)
             Assert.IsTrue(overlay.IsDisposed, "Escape")
             Assert.IsTrue(main.Visible)
 
