@@ -5,6 +5,11 @@ Public Class StartTests
 
     <Test>
     Public Sub StartGreetsOnceAndTheNextStartKeepsSizeAndJpegQuality()
+        ' A first start: nothing stored yet in the settings folder that test.sh gives the tests.
+        For Each stored In IO.Directory.GetFiles(Environment.GetEnvironmentVariable("XDG_DATA_HOME"), "user.config", IO.SearchOption.AllDirectories)
+            If IO.File.ReadAllText(stored).Contains("fenreMex.My.MySettings") Then IO.File.Delete(stored)
+        Next
+        fenreMex.My.Settings.PropertyValues.Clear()
         fenreMex.My.Settings.isProgramsFirstRun = True
         Dim splash As String = Nothing
         Dim draggedSize As Size
@@ -21,7 +26,7 @@ Public Class StartTests
                     If ticks = 5 Then
                         ' The user drags the window's corner (with the window manager's Alt + right button).
                         Dim place = OnScreen(main)
-                        SendInput($"mousemove {place.Right - 20} {place.Bottom - 20} keydown alt mousedown 3 mousemove {place.Right + 40} {place.Bottom + 30} mouseup 3 keyup alt")
+                        SendInput($"mousemove {place.Right - 60} {place.Bottom - 60} keydown alt mousedown 3 sleep 0.1 mousemove {place.Right - 30} {place.Bottom - 40} sleep 0.1 mousemove {place.Right} {place.Bottom - 20} sleep 0.1 mouseup 3 keyup alt")
                     ElseIf ticks = 15 Then
                         draggedSize = main.Size
                         main.tsMnuSaveJpegBest.PerformClick()
@@ -38,6 +43,9 @@ Public Class StartTests
         Assert.IsFalse(fenreMex.My.Settings.isProgramsFirstRun)
         Assert.AreEqual(draggedSize, fenreMex.My.Settings.userAdjustedProgramSize)
         Assert.AreEqual("tsMnuSaveJpegBest", fenreMex.My.Settings.jpegQualitySetting)
+        Assert.AreEqual(Color.Red, fenreMex.My.Settings.Fullscreen_Draw_PenColor)
+        Assert.AreEqual(Color.White, fenreMex.My.Settings.Fullscreen_Draw_FillColor)
+        Assert.AreEqual(2, fenreMex.My.Settings.Fullscreen_Draw_PenSize)
 
         Using dialogs As New Dialogs
             Dim main = ShowMain()
