@@ -37,6 +37,23 @@ Public Class CaptureTests
     End Sub
 
     <Test>
+    Public Sub EntireScreenMinimizedToTaskbarLeavesTheProgramOutAndShowsItAgain()
+        Dim main = ShowMain()
+        main.chkCaptureWithMouseCursor.Checked = False
+        Dim status = OnScreen(main.ssBottom)
+        main.tsMnuMakeProgramInvisible.PerformClick()
+
+        main.btnCaptureEntireScreen.PerformClick()
+        Assert.AreNotEqual(main.ssBottom.BackColor.ToArgb, Captured.GetPixel(status.X + 400, status.Y + 5).ToArgb)
+        Assert.IsTrue(main.Visible)
+        Assert.AreEqual(1.0, main.Opacity)
+
+        main.chkFullscreenWithoutProgram.Checked = False
+        main.btnCaptureEntireScreen.PerformClick()
+        Assert.AreEqual(main.ssBottom.BackColor.ToArgb, Captured.GetPixel(status.X + 400, status.Y + 5).ToArgb)
+    End Sub
+
+    <Test>
     Public Sub DraggedTargetAndItsParentAreCaptured()
         Dim main = ShowBlueInRedAndMain()
         Dim icon = OnScreen(main.pnlIcon).Location + New Size(10, 10)

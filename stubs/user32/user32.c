@@ -9,6 +9,8 @@
  */
 #define _GNU_SOURCE
 #include <dlfcn.h>
+#include <stdio.h>
+#include <unistd.h>
 #include <X11/Xlib.h>
 #include <X11/extensions/Xfixes.h>
 
@@ -154,11 +156,28 @@ Window WindowFromPoint(int x, int y)
     return window;
 }
 
+/*
+ * Under a compositing manager the root window holds what it last painted: a window just hidden
+ * is still there until it paints again. The screen is read once it has had the time to.
+ */
+static void wait_for_compositor(void)
+{
+    char selection[32];
+    snprintf(selection, sizeof selection, "_NET_WM_CM_S%d", DefaultScreen(display));
+    if (XGetSelectionOwner(display, XInternAtom(display, selection, False)) == None)
+        return;
+    XSync(display, False);
+    usleep(100000);
+}
+
 void *GetWindowDC(Window window)
 {
     void *graphics = NULL;
-    if (open_display())
-        GdipCreateFromXDrawable_linux(window, display, &graphics);
+    if (!open_display())
+        return NULL;
+    if (window == DefaultRootWindow(display))
+        wait_for_compositor();
+    GdipCreateFromXDrawable_linux(window, display, &graphics);
     return graphics;
 }
 
