@@ -20,8 +20,10 @@ Namespace My
             End If
         End Sub
 
-        'Mono's settings provider saves a setting still at its default as an empty value, which reads
-        'back as Color.Empty; assigning each value to itself makes it save the value.
+        ''' <summary>
+        ''' Mono's settings provider saves a setting still at its default as an empty value, which
+        ''' reads back as Color.Empty. Assigning each value to itself makes it save the value.
+        ''' </summary>
         Private Sub SaveEveryValue(ByVal sender As Global.System.Object, ByVal e As Global.System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
             For Each value As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
                 value.PropertyValue = value.PropertyValue
