@@ -122,14 +122,14 @@ Module apiModule
     Alias "GetClassInfoW" _
     (ByVal hInstance As Integer,
     ByVal lpClassName As String,
-    ByVal lpWndClass As WNDCLASS) As Integer
+    ByRef lpWndClass As WNDCLASS) As Integer
     Public Declare Auto Function GetClassInfoEx Lib "user32" Alias "GetClassInfoExW" _
     (ByVal hInstance As Integer,
     ByVal lpClassName As String,
-    ByVal lpWndClass As WndClassEX) As Integer
+    ByRef lpWndClass As WndClassEX) As Integer
 
     Public Declare Auto Function FlashWindowEx Lib "user32" Alias "FlashWindowEx" _
-    (ByVal pfwi As FLASHWINFO) As Boolean
+    (ByRef pfwi As FLASHWINFO) As Boolean
 
     Public Declare Auto Function FindWindow Lib "user32" Alias "FindWindow" _
     (ByVal lpClassName As String,
@@ -190,7 +190,7 @@ Module apiModule
 
     Public Declare Auto Function GetDCEx Lib "user32" Alias "GetDCEx" _
     (ByVal hwnd As IntPtr,
-    ByVal hrgnClip As Rectangle,
+    ByVal hrgnClip As IntPtr,
     ByVal flags As Integer) As IntPtr
 
     Public Declare Auto Function GetPixel Lib "gdi32" Alias "GetPixel" _
@@ -338,7 +338,7 @@ Module apiModule
     (ByVal hwnd As IntPtr) As Integer
 
     Public Declare Auto Function GetMessage Lib "user32" Alias "GetMessageW" _
-    (ByVal lpMsg As Msg,
+    (ByRef lpMsg As Msg,
     ByVal hwnd As IntPtr,
     ByVal wMsgFilterMin As Integer,
     ByVal wMsgFilterMax As Integer) As Integer
@@ -392,8 +392,8 @@ Module apiModule
     Public Const EM_LINELENGTH As Integer = &HC1
     Public Const EM_LINESCROLL As Integer = &HB6
     Public Const EM_SETREADONLY As Integer = &HCF
-    Public Const CB_FINDSTRING As Integer = &H40C
-    Public Const CB_SHOWDROPDOWN As Integer = &H40F
+    Public Const CB_FINDSTRING As Integer = &H14C
+    Public Const CB_SHOWDROPDOWN As Integer = &H14F
     Public Const CB_SETDROPPEDWIDTH As Integer = &H160
 
     ''' <summary>
@@ -592,7 +592,7 @@ Module apiModule
     ByVal cy As Long,
     ByVal wFlags As Long) As Long
     Public Declare Auto Function EnableWindow Lib "user32" Alias "EnableWindow" (ByVal windowHandle As IntPtr, ByVal notModalWindow As Boolean) As Integer
-    Public Declare Auto Function DisableWindow Lib "user32" Alias "DisableWindow" (ByVal windowHandle As IntPtr, ByVal notModalWindow As Boolean) As Integer
+    Public Declare Auto Function DisableWindow Lib "user32" Alias "EnableWindow" (ByVal windowHandle As IntPtr, ByVal notModalWindow As Boolean) As Integer
     Public Enum MakeAsModal
         Modal = 0
         Modalless = 1
@@ -677,7 +677,7 @@ Module apiModule
             siblingHandle = GetWindow(siblingHandle, GW_HWNDNEXT)
         End While
         siblingHandle = GetWindow(siblingHandle, GW_HWNDLAST)
-        siblingWindows.Add(siblingHandle)
+        If siblingHandle.ToInt32 <> 0 Then siblingWindows.Add(siblingHandle)
         Return siblingWindows
     End Function
 
@@ -697,8 +697,8 @@ Module apiModule
             End If
         End While
 
-        childHandle = GetWindow(hwnd, GW_HWNDLAST)
-        totalWindowCollection.Add(childHandle)
+        childHandle = GetWindow(childHandle, GW_HWNDLAST)
+        If childHandle.ToInt32 <> 0 Then totalWindowCollection.Add(childHandle)
         Return totalWindowCollection
     End Function
 

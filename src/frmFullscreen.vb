@@ -13,6 +13,7 @@ Public Class frmFullscreen
         ' Text is drawn 5 pixels right of and above the pointer, straight onto pic. The next
         ' pic.Refresh erases it.
         g.DrawString(Cursor.Position.ToString & ControlChars.CrLf & ControlChars.CrLf & drawWidth.ToString & " x " & drawHeight.ToString, f, fillBrush, Cursor.Position.X + 5, Cursor.Position.Y - 5)
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -59,28 +60,32 @@ Public Class frmFullscreen
                 Dim b As New Bitmap(drawingSize.Width, drawingSize.Height)
                 Dim g As Graphics = Graphics.FromImage(b)
 
-                If frmMain.chkCaptureWithMouseCursor.Checked Then
-                    If Cursor.Position.X >= drawX Then
-                        If Cursor.Position.X <= drawingSize.Width + drawX Then
-                            If frmMain.tsMnuInvertMouseIcon.Checked Then
-                                g.DrawImage(InvertImage(getCursorIconImage, False), Cursor.Position - mouseHotspot)
-                            Else
-                                g.DrawImage(getCursorIconImage, Cursor.Position - mouseHotspot)
-                            End If
-                        End If
-                    End If
-                End If
-
                 g.Clear(Color.Transparent)
                 Me.Refresh()
 
                 ' drawX and drawY are pic coordinates but are used here as desktop coordinates.
                 ' They line up because the form is borderless and maximized, and pic is docked to
                 ' fill it.
-                Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, GetWindowDC(hwndDesktop), drawX, drawY, 13369376)
+                Dim desktopDeviceContext As IntPtr = GetWindowDC(hwndDesktop)
+                Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, 13369376)
                 drawBitmapBuffer = b
                 ' The HDC taken by GetHdc must be released before b is drawn from or handed on.
                 g.ReleaseHdc()
+                ReleaseDC(hwndDesktop, desktopDeviceContext)
+
+                ' The cursor goes over the copied pixels, at its place within the selection.
+                If frmMain.chkCaptureWithMouseCursor.Checked Then
+                    If Cursor.Position.X >= drawX Then
+                        If Cursor.Position.X <= drawingSize.Width + drawX Then
+                            If frmMain.tsMnuInvertMouseIcon.Checked Then
+                                g.DrawImage(InvertImage(getCursorIconImage, False), Cursor.Position - mouseHotspot - New Size(drawX, drawY))
+                            Else
+                                g.DrawImage(getCursorIconImage, Cursor.Position - mouseHotspot - New Size(drawX, drawY))
+                            End If
+                        End If
+                    End If
+                End If
+                g.Dispose()
 
                 frmMain.picImage.Image = resizeScreenShot(b, frmMain.picImage.Width, frmMain.picImage.Height, drawingSize.Width, drawingSize.Height)
                 frmMain.picImage.SizeMode = PictureBoxSizeMode.CenterImage
@@ -99,7 +104,11 @@ Public Class frmFullscreen
 
     Private Sub frmFullscreen_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This is the backing bitmap for the bitmap draw mode. It is sized from the form at Load,
-        ' and shapes past its bounds are clipped.
+        ' and shapes past its bounds are clipped. The last overlay's bitmap is freed first.
+        If Not drawOutlineOrFillBitmap Is Nothing Then
+            drawOutlineOrFillGraphics.Dispose()
+            drawOutlineOrFillBitmap.Dispose()
+        End If
         drawOutlineOrFillBitmap = New Drawing.Bitmap(Me.Size.Width, Me.Size.Height)
         drawOutlineOrFillGraphics = Graphics.FromImage(drawOutlineOrFillBitmap)
         Me.SetStyle(ControlStyles.AllPaintingInWmPaint, True)
@@ -123,6 +132,7 @@ Public Class frmFullscreen
                 drawY = e.Y
                 drawRedirectX = e.X
                 drawRedirectY = e.Y
+                drawDrawPen.Dispose()
                 drawDrawPen = New Pen(drawPenColor, drawPenSize)
                 drawDrawPen.DashStyle = Drawing2D.DashStyle.Dot
                 Me.Cursor = Cursors.Cross
@@ -141,9 +151,11 @@ Public Class frmFullscreen
             If e.Button = Windows.Forms.MouseButtons.Left Or e.Button = Windows.Forms.MouseButtons.Middle Then
                 ' The press point stays in drawRedirectX/Y. A drag left of or above it moves the
                 ' origin to the pointer and measures back to that point. Press at (100,50) and
-                ' move to (40,80): drawX = 40, drawWidth = 60, drawY = 50, drawHeight = 30.
+                ' move to (40,80): drawX = 40, drawWidth = 60, drawY = 50, drawHeight = 30. A drag
+                ' right of or below it puts the origin back on that point.
                 If Not (e.X - drawX = drawWidth) Or Not (e.Y - drawY = drawHeight) Then
                     If e.Y > drawRedirectY Then
+                        drawY = drawRedirectY
                         drawHeight = (e.Y - drawY)
                     Else
                         drawHeight = drawRedirectY - e.Y 'redirect
@@ -151,6 +163,7 @@ Public Class frmFullscreen
                     End If
 
                     If e.X > drawRedirectX Then
+                        drawX = drawRedirectX
                         drawWidth = (e.X - drawX)
                     Else
                         drawWidth = drawRedirectX - e.X
@@ -162,7 +175,9 @@ Public Class frmFullscreen
                             ' Shapes drawn through CreateGraphics are not kept. Refresh wipes the
                             ' previous rectangle, and the next repaint wipes this one.
                             pic.Refresh()
-                            pic.CreateGraphics.DrawRectangle(drawDrawPen, drawX, drawY, drawWidth, drawHeight)
+                            Using picGraphics As Graphics = pic.CreateGraphics
+                                picGraphics.DrawRectangle(drawDrawPen, drawX, drawY, drawWidth, drawHeight)
+                            End Using
                         Else
                             ' This mode draws into a bitmap shown as pic.Image, so the shape
                             ' survives repaints. Clearing first removes the previous frame.
@@ -173,7 +188,9 @@ Public Class frmFullscreen
                     Else
                         If My.Settings.Fullscreen_Draw_Mode_Default = True Then
                             pic.Refresh()
-                            pic.CreateGraphics.FillRectangle(fillBrush, drawX, drawY, drawWidth, drawHeight)
+                            Using picGraphics As Graphics = pic.CreateGraphics
+                                picGraphics.FillRectangle(fillBrush, drawX, drawY, drawWidth, drawHeight)
+                            End Using
                         Else
                             drawOutlineOrFillGraphics.Clear(pic.BackColor)
                             drawOutlineOrFillGraphics.FillRectangle(fillBrush, drawX, drawY, drawWidth, drawHeight)
@@ -215,24 +232,27 @@ Public Class frmFullscreen
             Dim b As New Bitmap(drawingSize.Width, drawingSize.Height)
             Dim g As Graphics = Graphics.FromImage(b)
 
+            g.Clear(Color.Transparent)
+            Me.Refresh()
+
+            Dim desktopDeviceContext As IntPtr = GetWindowDC(hwndDesktop)
+            Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, 13369376)
+            drawBitmapBuffer = b
+            g.ReleaseHdc()
+            ReleaseDC(hwndDesktop, desktopDeviceContext)
+
             If frmMain.chkCaptureWithMouseCursor.Checked Then
                 If Cursor.Position.X >= drawX Then
                     If Cursor.Position.X <= drawingSize.Width + drawX Then
                         If frmMain.tsMnuInvertMouseIcon.Checked Then
-                            g.DrawImage(InvertImage(getCursorIconImage, False), Cursor.Position - mouseHotspot)
+                            g.DrawImage(InvertImage(getCursorIconImage, False), Cursor.Position - mouseHotspot - New Size(drawX, drawY))
                         Else
-                            g.DrawImage(getCursorIconImage, Cursor.Position - mouseHotspot)
+                            g.DrawImage(getCursorIconImage, Cursor.Position - mouseHotspot - New Size(drawX, drawY))
                         End If
                     End If
                 End If
             End If
-
-            g.Clear(Color.Transparent)
-            Me.Refresh()
-
-            Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, GetWindowDC(hwndDesktop), drawX, drawY, 13369376)
-            drawBitmapBuffer = b
-            g.ReleaseHdc()
+            g.Dispose()
 
             frmMain.picImage.Image = resizeScreenShot(b, frmMain.picImage.Width, frmMain.picImage.Height, drawingSize.Width, drawingSize.Height)
             frmMain.picImage.SizeMode = PictureBoxSizeMode.CenterImage

@@ -50,8 +50,9 @@ Partial Public Class frmMain
 
 
       GetWindowRect(WindowHandle, targetWindowRect)
+      If chkClientAreaOnly.Checked Then GetClientRect(WindowHandle, targetWindowRect)
       ' The size comes from the screen rectangle of the window, e.g. Left 100 and Right 740 give a
-      ' width of 640.
+      ' width of 640, or from its client rectangle when only the client area is shot.
       Dim windowSize As New Size(targetWindowRect.Right - targetWindowRect.Left, targetWindowRect.Bottom - targetWindowRect.Top)
       Dim WindowBMP As New Bitmap(windowSize.Width, windowSize.Height)
       Dim WindowGraphic As Graphics = Graphics.FromImage(WindowBMP)
@@ -61,8 +62,8 @@ Partial Public Class frmMain
       WindowGraphic.CompositingQuality = CompositingQuality.HighQuality
 
       If chkClientAreaOnly.Checked Then
-        ' The client-area DC starts at the client origin, while the copy size still comes from the
-        ' whole window rectangle.
+        ' The client-area DC starts at the client origin, and the copy size comes from the client
+        ' rectangle.
         windowDeviceContext = GetDC(WindowHandle)
         BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, windowDeviceContext, 0, 0, &HCC0020)
 
@@ -77,6 +78,7 @@ Partial Public Class frmMain
       ' handle it was taken from.
       WindowGraphic.ReleaseHdc()
       ReleaseDC(WindowHandle, windowDeviceContext)
+      WindowGraphic.Dispose()
 
       picImage.Image = resizeScreenShot(WindowBMP, picImage.Width, picImage.Height, WindowBMP.Width, WindowBMP.Height)
       ' The full-size copy is the source for the actual-size view and for every re-fit. picImage
@@ -88,6 +90,7 @@ Partial Public Class frmMain
       lblImageWidth.Text = "Snapshot Width: " & WindowBMP.Size.Width.ToString
       lblImageHeight.Text = "Snapshot Height: " & WindowBMP.Size.Height.ToString
       tsLblInformation.Text = "Target was Captured. The size is: " & WindowBMP.Size.ToString
+      WindowBMP.Dispose()
 
     Catch ex As Exception
 
@@ -154,6 +157,7 @@ Partial Public Class frmMain
         End If
 
       End If
+      WindowGraphic.Dispose()
 
       ' This stores the same bitmap object that carries the cursor overlay, not a copy, so the fit
       ' and actual-size views show the cursor too.
@@ -262,9 +266,11 @@ Partial Public Class frmMain
 
   Private Sub btnKeyboardEntireScreen_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnKeyboardEntireScreen.Click
 
-    ' The simulated PrintScreen puts a screen image on the clipboard. If it is not there yet when
-    ' checked, nothing is displayed.
+    ' The simulated PrintScreen puts a screen image on the clipboard once the key is released. The
+    ' system handles the keys after this call returns, so the pause gives it time to.
     keybd_event(CInt(Keys.PrintScreen), 0, 0, 0)
+    keybd_event(CInt(Keys.PrintScreen), 0, KEYEVENTF_KEYUP, 0)
+    System.Threading.Thread.Sleep(500)
 
     If My.Computer.Clipboard.ContainsImage Then
       Dim img As Image = My.Computer.Clipboard.GetImage
@@ -387,8 +393,9 @@ Partial Public Class frmMain
           ' drawRedirectX/Y stay fixed at the press point. When the pointer crosses to the left of
           ' or above it, the origin moves to the pointer and the size becomes anchor minus
           ' pointer, so width and height never go negative. Example: anchor X 200, pointer X 150
-          ' gives drawX 150 and drawWidth 50.
+          ' gives drawX 150 and drawWidth 50. Back across it, the origin returns to the anchor.
           If e.Y > drawRedirectY Then
+            drawY = drawRedirectY
             drawHeight = e.Y - drawY
 
           Else
@@ -398,6 +405,7 @@ Partial Public Class frmMain
           End If
 
           If e.X > drawRedirectX Then
+            drawX = drawRedirectX
             drawWidth = e.X - drawX
 
           Else
@@ -409,6 +417,7 @@ Partial Public Class frmMain
 
           Dim G As Graphics = Me.CreateGraphics()
           G.DrawRectangle(drawDrawPen, drawX, drawY, drawWidth, drawHeight)
+          G.Dispose()
         End If
 
 
@@ -688,6 +697,7 @@ Partial Public Class frmMain
 
     ' This edits the displayed image in place. drawBitmapBuffer is left untouched, so re-fitting
     ' or switching to actual size shows the unconverted capture again.
+    If picImage.Image Is Nothing Then Exit Sub
     Dim thatBitmap As Bitmap = CType(picImage.Image, Bitmap)
 
     Dim grayInt As Integer

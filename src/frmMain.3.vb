@@ -33,6 +33,7 @@ Partial Public Class frmMain
 
                     saveImageFilename = dlg.FileName
                     g.DrawImage(drawBitmapBuffer, 0, 0)
+                    g.Dispose()
 
                     ' The extension is whatever follows the last dot and is lower-cased, so
                     ' "shot.v2.PNG" gives "png". A name with no dot yields the whole name and
@@ -43,11 +44,14 @@ Partial Public Class frmMain
                     If filetypeExtension = "jpg" Or filetypeExtension = "jpeg" Then  ' Save As JPEG
                         If tsMnuSaveJpegBest.Checked Then
                             ' The quality comes from saveImageCompressionQuality, which the JPEG
-                            ' menu handlers set to 96 (Best), 85 (Good) or 66 (Fair).
+                            ' menu handlers set to 96 (Best), 85 (Good) or 66 (Fair); Custom keeps
+                            ' the last of these.
                             SaveJPGWithCompressionSetting(saveBitmap, saveImageFilename, saveImageCompressionQuality) ' JPEG Codec with defined options
                         ElseIf tsMnuSaveJpegGood.Checked Then
                             SaveJPGWithCompressionSetting(saveBitmap, saveImageFilename, saveImageCompressionQuality) ' JPEG Codec with defined options
                         ElseIf tsMnuSaveJpegFair.Checked Then
+                            SaveJPGWithCompressionSetting(saveBitmap, saveImageFilename, saveImageCompressionQuality) ' JPEG Codec with defined options
+                        ElseIf tsMnuSaveJpegCustom.Checked Then
                             SaveJPGWithCompressionSetting(saveBitmap, saveImageFilename, saveImageCompressionQuality) ' JPEG Codec with defined options
                         End If
                     ElseIf filetypeExtension = "bmp" Then  ' Save As BMP
@@ -72,6 +76,7 @@ Partial Public Class frmMain
                         ' whatever the extension says.
                         saveBitmap.Save(saveImageFilename)
                     End If
+                    saveBitmap.Dispose()
 
                     If tsMnuOpenFolderAfterSave.Checked = True Then
                         ' Minimize first so Explorer is not opened behind this window. The 500 ms

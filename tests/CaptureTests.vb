@@ -151,6 +151,37 @@ Public Class CaptureTests
     End Sub
 
     <Test>
+    Public Sub SelectedAreaDraggedBackPastItsStartBeginsThereAndHoldsTheCursor()
+        ShowWindow(New Rectangle(40, 40, 300, 200), red)
+        Dim main = ShowMain()
+
+        Using dialogs As New Dialogs
+            OpenSelection(main, dialogs)
+            Xdotool("mousemove 100 80 mousedown 1")
+            Xdotool("mousemove 60 60")
+            Xdotool("mousemove 180 150")
+            Xdotool("mouseup 1")
+            Xdotool("mousemove 140 115 key Return")
+            Assert.AreEqual(New Size(80, 70), Captured.Size)
+            Dim pixels = CursorTests.CursorPixels(New Point(40, 35)).ToList()
+            Assert.IsNotEmpty(pixels)
+            For Each pixel In pixels
+                Assert.AreEqual(pixel.Item1.ToArgb, pixel.Item2.ToArgb, "Enter")
+            Next
+
+            Dim overlay = OpenSelection(main, dialogs)
+            Xdotool("mousemove 100 80 mousedown 1")
+            Xdotool("mousemove 180 150")
+            Xdotool("mouseup 1")
+            Xdotool("mousemove 140 115")
+            overlay.cMnuFinish.PerformClick()
+            For Each pixel In CursorTests.CursorPixels(New Point(40, 35))
+                Assert.AreEqual(pixel.Item1.ToArgb, pixel.Item2.ToArgb, "Lets See Our Result!")
+            Next
+        End Using
+    End Sub
+
+    <Test>
     Public Sub TargetCaptureWithoutTargetOrParentSaysSo()
         Dim top = ShowWindow(New Rectangle(40, 40, 300, 200), red)
         Dim main = ShowMain()

@@ -4,7 +4,7 @@ Public Class CursorTests
     Inherits DesktopTest
 
     ''' <summary>Each opaque pixel of the cursor image, where the capture has it: at the pointer less the hotspot.</summary>
-    Private Shared Function CursorPixels(pointer As Point) As IEnumerable(Of Tuple(Of Color, Color))
+    Friend Shared Function CursorPixels(pointer As Point) As IEnumerable(Of Tuple(Of Color, Color))
         Dim cursor = screenShotModule.getCursorIconImage()
         Dim corner = pointer - CType(screenShotModule.mouseHotspot, Size)
         Return From x In Enumerable.Range(0, cursor.Width), y In Enumerable.Range(0, cursor.Height)

@@ -73,14 +73,14 @@ Public Class SaveTests
     Public Sub JpegQualityIsBestGoodOrFair()
         Dim main = MainWithCapture()
         ' libjpeg scales its base tables by the quality: the first luminance entry, 16, becomes
-        ' 1 at quality 96, 5 at 85 and 11 at 66.
+        ' 1 at quality 96, 5 at 85 and 11 at 66. Custom keeps the quality chosen last.
         Dim choices = {Tuple.Create(main.tsMnuSaveJpegBest, 96, 1), Tuple.Create(main.tsMnuSaveJpegGood, 85, 5),
-                       Tuple.Create(main.tsMnuSaveJpegFair, 66, 11)}
+                       Tuple.Create(main.tsMnuSaveJpegFair, 66, 11), Tuple.Create(main.tsMnuSaveJpegCustom, 66, 11)}
 
         For Each choice In choices
             choice.Item1.PerformClick()
             Assert.AreEqual(choice.Item2, screenShotModule.saveImageCompressionQuality)
-            Dim bytes = IO.File.ReadAllBytes(SaveAs(main, $"q{choice.Item2}.jpg"))
+            Dim bytes = IO.File.ReadAllBytes(SaveAs(main, choice.Item1.Name & ".jpg"))
             Dim table = Enumerable.Range(0, bytes.Length - 1).First(Function(i) bytes(i) = &HFF AndAlso bytes(i + 1) = &HDB)
             Assert.AreEqual(choice.Item3, bytes(table + 5), choice.Item1.Text)
         Next

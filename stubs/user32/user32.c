@@ -187,6 +187,16 @@ void *GetDC(Window window)
     return GetWindowDC(window);
 }
 
+int GetClientRect(Window window, RECT *rect)
+{
+    if (!GetWindowRect(window, rect))
+        return 0;
+    rect->right -= rect->left;
+    rect->bottom -= rect->top;
+    rect->left = rect->top = 0;
+    return 1;
+}
+
 int ReleaseDC(Window window, void *dc)
 {
     return GdipDeleteGraphics(dc) == 0;
