@@ -67,7 +67,7 @@ Public Class frmFullscreen
                 ' They line up because the form is borderless and maximized, and pic is docked to
                 ' fill it.
                 Dim desktopDeviceContext As IntPtr = GetWindowDC(hwndDesktop)
-                Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, 13369376)
+                BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, SRCCOPY)
                 drawBitmapBuffer = b
                 ' The HDC taken by GetHdc must be released before b is drawn from or handed on.
                 g.ReleaseHdc()
@@ -236,7 +236,7 @@ Public Class frmFullscreen
             Me.Refresh()
 
             Dim desktopDeviceContext As IntPtr = GetWindowDC(hwndDesktop)
-            Dim result As Integer = BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, 13369376)
+            BitBlt(g.GetHdc, 0, 0, drawingSize.Width, drawingSize.Height, desktopDeviceContext, drawX, drawY, SRCCOPY)
             drawBitmapBuffer = b
             g.ReleaseHdc()
             ReleaseDC(hwndDesktop, desktopDeviceContext)

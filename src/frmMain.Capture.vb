@@ -65,11 +65,11 @@ Partial Public Class frmMain
         ' The client-area DC starts at the client origin, and the copy size comes from the client
         ' rectangle.
         windowDeviceContext = GetDC(WindowHandle)
-        BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, windowDeviceContext, 0, 0, &HCC0020)
+        BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, windowDeviceContext, 0, 0, SRCCOPY)
 
       Else
         windowDeviceContext = GetWindowDC(WindowHandle)
-        BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, windowDeviceContext, 0, 0, &HCC0020)
+        BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, windowDeviceContext, 0, 0, SRCCOPY)
 
       End If
 
@@ -140,7 +140,7 @@ Partial Public Class frmMain
 
 
       Dim desktopDeviceContext As IntPtr = GetWindowDC(WindowHandle)
-      BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, desktopDeviceContext, 0, 0, &HCC0020)
+      BitBlt(WindowGraphic.GetHdc(), 0, 0, windowSize.Width, windowSize.Height, desktopDeviceContext, 0, 0, SRCCOPY)
       WindowGraphic.ReleaseHdc()
       ReleaseDC(WindowHandle, desktopDeviceContext)
 
