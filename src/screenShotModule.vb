@@ -102,7 +102,7 @@ Module screenShotModule
         info = ImageCodecInfo.GetImageEncoders()
         Dim myImageCodecInfo As ImageCodecInfo = info(3)
 
-        myEncoderParameters.Param(0) = New EncoderParameter(Imaging.Encoder.Compression, 4L)
+        myEncoderParameters.Param(0) = New EncoderParameter(Imaging.Encoder.Compression, CLng(EncoderValue.CompressionCCITT4))
 
     End Sub
 
@@ -332,7 +332,7 @@ Module screenShotModule
 
             Dim eps As New System.Drawing.Imaging.EncoderParameters(1)
             Dim ep As New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, _
-                CLng(Fix(2))) ' LZW 2
+                CLng(EncoderValue.CompressionLZW))
             eps.Param(0) = ep
 
             Dim ici As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/tiff")
