@@ -607,8 +607,7 @@ Module apiModule
     ''' FlashWindow. The function result is never assigned, so callers always get 0.
     ''' </summary>
     Public Function doWindowFlash(ByVal flags As Integer) As Integer
-        Dim flaggingSuccessful As Boolean = True
-        flaggingSuccessful = FlashWindow(whPoint, Invert)
+        FlashWindow(whPoint, Invert)
     End Function
 
     ''' <summary>
@@ -645,26 +644,19 @@ Module apiModule
     End Function
 
     Function getChildWindow(ByVal hwnd As IntPtr) As IntPtr
-        Dim thisWHandle As IntPtr = Nothing
-
         ' GW_CHILD gives the child at the top of the z-order, or a zero handle when hwnd has no
         ' children.
-        thisWHandle = GetWindow(hwnd, GW_CHILD)
-        Return thisWHandle
+        Return GetWindow(hwnd, GW_CHILD)
     End Function
 
     Function getSiblingHandle(ByVal hwnd As IntPtr) As IntPtr
-        Dim thisWHandle As IntPtr = Nothing
-
         ' GW_HWNDFIRST gives the topmost window at the same level as hwnd, which can be hwnd
         ' itself.
-        thisWHandle = GetWindow(hwnd, GW_HWNDFIRST)
-        Return thisWHandle
+        Return GetWindow(hwnd, GW_HWNDFIRST)
     End Function
 
     Function getAllSiblingWindows(ByVal hwnd As IntPtr) As Collection
-        Dim thisWHandle As IntPtr = Nothing,
-          siblingWindows As New Collection,
+        Dim siblingWindows As New Collection,
           siblingHandle As IntPtr = Nothing
         siblingHandle = GetWindow(hwnd, GW_HWNDFIRST)
         ' The walk covers every window at hwnd's own z-order level, from the top down, and ends
@@ -683,7 +675,6 @@ Module apiModule
 
     Public Function getAllChildWindows(ByVal hwnd As IntPtr) As Collection
         Dim totalWindowCollection As New Collection,
-            thisWHandle As IntPtr = Nothing,
             childHandle As IntPtr = Nothing
         'First child window
         childHandle = GetWindow(hwnd, GW_HWNDFIRST)

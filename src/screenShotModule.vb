@@ -206,9 +206,7 @@ Module screenShotModule
         newWidth = oldWidth * fFactor
         newHeight = oldHeight * fFactor
 
-        Dim newSize As New Size(newWidth, newHeight)
-
-        Return newSize
+        Return New Size(newWidth, newHeight)
 
     End Function
 
