@@ -19,7 +19,7 @@ Public NotInheritable Class frmAboutProgram
     ''' Shows update info
     ''' </summary>
     ''' <remarks>Demonstrating the use of UpdateCheckInfo, which is returned by
-    ''' ApplicationDeploymnet.CheckForDetailedUpdate.
+    ''' ApplicationDeployment.CheckForDetailedUpdate.
     ''' </remarks>
     Private Sub InstallUpdateSyncWithInfo()
         Dim info As UpdateCheckInfo = Nothing
@@ -106,7 +106,7 @@ Public NotInheritable Class frmAboutProgram
 
 #End Region
 
-    Private Sub aboutProgram_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAboutProgram_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' When the assembly has no Title, the assembly name without its extension is used instead.

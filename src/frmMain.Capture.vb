@@ -529,7 +529,7 @@ Partial Public Class frmMain
     My.Settings.Fullscreen_Draw_Style_Default = False
   End Sub
 
-  Private Sub DrawColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsMnuFullscreenDrawColor.Click
+  Private Sub tsMnuFullscreenDrawColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsMnuFullscreenDrawColor.Click
     Try
 
       Dim colorDia As New ColorDialog
@@ -741,7 +741,7 @@ Partial Public Class frmMain
     frmFullscreen.Show(Me)
   End Sub
 
-  Private Sub btnCaptureTargetWindowDropDown_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCaptureTargetWindowDropDown.Click
+  Private Sub btnCaptureTargetWindowDropDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCaptureTargetWindowDropDown.Click
     cMnuTargetScreenshot.Show(Cursor.Position)
   End Sub
 

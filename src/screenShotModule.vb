@@ -116,7 +116,7 @@ Module screenShotModule
     End Sub
 
     ' Other encoding methods
-    Public Function GetImageCodeInfo(ByVal mimeType As String) As ImageCodecInfo
+    Public Function GetImageCodecInfo(ByVal mimeType As String) As ImageCodecInfo
         Dim encoders As ImageCodecInfo()
 
         encoders = ImageCodecInfo.GetImageEncoders()
