@@ -268,7 +268,7 @@ Partial Public Class frmMain
 
     ' The simulated PrintScreen puts a screen image on the clipboard once the key is released. The
     ' system handles the keys after this call returns, so the pause gives it time to.
-    keybd_event(CInt(Keys.PrintScreen), 0, 0, 0)
+    keybd_event(CInt(Keys.PrintScreen), 0, KEYEVENTF_KEYDOWN, 0)
     keybd_event(CInt(Keys.PrintScreen), 0, KEYEVENTF_KEYUP, 0)
     System.Threading.Thread.Sleep(500)
 
