@@ -83,11 +83,12 @@ Public Module Desktop
             AddHandler stopper.Tick,
                 Sub()
                     ' A modal dialog's own loop runs inside this one; the loop ends after it. One that
-                    ' nothing answers is closed 10 s on, so that no test waits on it.
+                    ' nothing answers is closed 10 s on, so that no test waits on it. A closed dialog's
+                    ' loop can still be running, and ExitThread ends this loop only while it runs, so
+                    ' it is asked on each tick until this loop ends.
                     Dim modal = Application.OpenForms.Cast(Of Form).Where(Function(form) form.Modal).ToList()
                     If Now > deadline.AddSeconds(10) Then modal.ForEach(Sub(form) form.Close())
                     If Now < deadline OrElse modal.Count > 0 Then Return
-                    stopper.Stop()
                     loopContext.ExitThread()
                 End Sub
             stopper.Start()
